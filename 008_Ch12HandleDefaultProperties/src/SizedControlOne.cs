@@ -1,0 +1,20 @@
+/*
+ * Placeholder control whose generated setup only names it and sizes it to 192 by 120 pixels.
+ */
+using System;
+using System.Windows.Forms;
+
+namespace Ch12_HandleDefaultProperties
+{
+    public partial class SizedControlOne : UserControl
+    {
+        public SizedControlOne()
+        {
+            InitializeComponent();
+        }
+
+        private void UserControl1_Load(object sender, EventArgs e)
+        {
+        }
+    }
+}
