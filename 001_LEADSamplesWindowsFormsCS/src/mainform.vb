@@ -125,9 +125,9 @@ Public Class MainForm
 
     Private Sub OnRubberBandTracking(ByVal sender As Object, ByVal e As LEAD.Windows.Forms.RubberBandEventArgs)
         Select Case e.Status
-            Case RubberBandEventArgs.TrackingStatus.Begin
+            Case RubberBandEventArgs.TrackingStatus.Start
                 statusBar.Text = e.Rectangle.Left & ", " & e.Rectangle.Top
-            Case RubberBandEventArgs.TrackingStatus.Track
+            Case RubberBandEventArgs.TrackingStatus.Tracking
                 statusBar.Text = e.Rectangle.Left & ", " & e.Rectangle.Top & " - " & e.Rectangle.Right & ", " & e.Rectangle.Bottom
             Case RubberBandEventArgs.TrackingStatus.End
                 ' A click without a drag ends with zero width or height and is not stored. Abs is
@@ -148,7 +148,7 @@ Public Class MainForm
                 End If
                 ' The status resets whether or not a rectangle was kept.
                 statusBar.Text = "Ready"
-            Case RubberBandEventArgs.TrackingStatus.Cancel
+            Case RubberBandEventArgs.TrackingStatus.Canceled
                 statusBar.Text = "Ready"
         End Select
     End Sub

@@ -228,6 +228,16 @@ namespace LEAD.Windows.Forms
 			{
 				return m_image;
 			}
+			set
+			{
+				m_image = value;
+				m_sourceRect = (m_image != null) ? new Rectangle(Point.Empty, m_image.Size) : Rectangle.Empty;
+				if(m_sizeMode == PictureBoxSizeMode.AutoSize && m_image != null)
+					Size = GetZoomedSrcSize(GetSrcRectangle());
+				ResetScrollbars();
+				TryRepaint();
+				m_rubberBand.ClipRectangle = GetRubberBandRectangle();
+			}
 		}
 
 		/// <summary>

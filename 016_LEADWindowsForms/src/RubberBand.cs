@@ -267,6 +267,30 @@ namespace LEAD.Windows.Forms
 		#endregion
 
 		#region Event Handlers
+		private void OnMouseDown(object sender, MouseEventArgs e)
+		{
+			// Only Left, Middle and Right have options; other buttons are not tracked.
+			if(e.Button != MouseButtons.Left && e.Button != MouseButtons.Middle && e.Button != MouseButtons.Right)
+				return;
+			if(Enabled && !m_tracking && m_buttonOptions[MouseButtonToIndex(e.Button)].Enabled)
+			{
+				Point ptClient = new Point(e.X, e.Y);
+				ptClient = m_owner.PointToScreen(ptClient);
+				ptClient = FitPointIntoClipRectangle(ptClient);
+				m_tracking = true;
+				m_trackingButton = e.Button;
+				m_trackingRect = new Rectangle(ptClient, Size.Empty);
+				Draw();
+				if(OnTracking != null)
+				{
+					Rectangle rect = m_owner.RectangleToClient(m_trackingRect);
+					RubberBandEventArgs band = new RubberBandEventArgs(RubberBandEventArgs.TrackingStatus.Start,
+						m_trackingButton, rect);
+					OnTracking(this, band);
+				}
+			}
+		}
+
 		private void OnMouseMove(object sender, MouseEventArgs e)
 		{
 			if(Enabled && m_tracking)

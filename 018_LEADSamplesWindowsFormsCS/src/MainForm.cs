@@ -231,17 +231,17 @@ namespace LEAD.Samples.Windows.Forms.CS
 			switch (e.Status)
 			{
 				
-				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.TrackingBegin :
+				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.Start :
 					// show 'empty' rectangle on the status bar
 					statusBar.Text = e.Rectangle.Left + ", " + e.Rectangle.Top + " - " + e.Rectangle.Right + ", " + e.Rectangle.Bottom;
 					break;
 				
-				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.TrackingContinue :
+				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.Tracking :
 					// show current rectangle on the status bar
 					statusBar.Text = e.Rectangle.Left + ", " + e.Rectangle.Top + " - " + e.Rectangle.Right + ", " + e.Rectangle.Bottom;
 					break;
 				
-				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.TrackingEnd :
+				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.End :
 				{
 					// if rectangle has non-zero width and height
 					if (System.Math.Abs(e.Rectangle.Width) > 0)
@@ -269,7 +269,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 				}
 				
 				// A cancelled drag adds nothing to the list.
-				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.TrackingCancel :
+				case LEAD.Windows.Forms.RubberBandEventArgs.TrackingStatus.Canceled :
 					// show 'Ready' text on the status bar
 					statusBar.Text = "Ready";
 					break;

@@ -1,0 +1,14 @@
+Public Class MainFormTests
+	<Fact>
+	Public Sub LeftDragOnMainFormStoresARectangle()
+		Dim form As New LEAD.Samples.Windows.Forms.CS.MainForm()
+		form.Show()
+		For Each name As String In New String() {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+			Dim at As Integer = If(name = "OnMouseDown", 10, 90)
+			GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, New Object() {New MouseEventArgs(MouseButtons.Left, 1, at, at, 0)})
+		Next
+		Dim rectangles As ArrayList = CType(form.GetType().GetField("m_rectangleList", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), ArrayList)
+		form.Close()
+		Assert.Single(rectangles)
+	End Sub
+End Class
