@@ -36,6 +36,8 @@ namespace Ch12_HandleDefaultProperties
             // 
             this.Name = "UserControl1";
             this.Size = new System.Drawing.Size(192, 120);
+            this.Load += new System.EventHandler(this.UserControl1_Load);
+            this.EnabledChanged += new System.EventHandler(this.UserControl1_EnabledChanged);
         }
 
         #endregion

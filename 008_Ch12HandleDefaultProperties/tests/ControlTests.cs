@@ -1,0 +1,37 @@
+using System.Drawing;
+using System.Windows.Forms;
+using Ch12_HandleDefaultProperties;
+using Xunit;
+
+public class ControlTests
+{
+    static void Paint(Control control, Bitmap bitmap)
+    {
+        using (Graphics g = Graphics.FromImage(bitmap))
+            typeof(Control).GetMethod("OnPaint", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(control, new object[] { new PaintEventArgs(g, new Rectangle(Point.Empty, bitmap.Size)) });
+    }
+
+    [Fact]
+    public void UserControl1IsEnabledAgainAndPaintsItsGradient()
+    {
+        UserControl1 control = new UserControl1 { BackColor = Color.FromArgb(0, 200, 255) };
+        control.Enabled = false;
+        Assert.True(control.Enabled);
+        Bitmap bitmap = new Bitmap(control.Width, control.Height);
+        Paint(control, bitmap);
+        Color top = bitmap.GetPixel(10, 0);
+        Assert.True(top.R < 8 && top.G < 8 && top.B < 8, top.ToString());
+        Color bottom = bitmap.GetPixel(10, bitmap.Height - 1);
+        Assert.True(bottom.G > 190 && bottom.B > 240, bottom.ToString());
+    }
+
+    [Fact]
+    public void EnabledForcingControlReEnablesOnPaint()
+    {
+        EnabledForcingControl control = new EnabledForcingControl();
+        control.Enabled = false;
+        Paint(control, new Bitmap(50, 50));
+        Assert.True(control.Enabled);
+    }
+}
