@@ -11,7 +11,7 @@ using System.Diagnostics;
 using System.Web.Services;
 using System.Web.Services.Protocols;
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.Helpers;
+using Microsoft.VisualBasic.CompilerServices;
 
 namespace Ch11_AddWebServiceRef.localhost
 {
