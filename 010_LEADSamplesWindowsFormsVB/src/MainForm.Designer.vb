@@ -165,10 +165,10 @@ Partial Class MainForm
 		Me.PictureBox.BorderStyle = System.Windows.Forms.BorderStyle.None
 		Me.PictureBox.Clip = Nothing
 		Me.PictureBox.Image = Nothing
-		Me.PictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.Zoom
+		Me.PictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.ZoomToRect
 		Me.PictureBox.Location = New System.Drawing.Point(256, 112)
 		Me.PictureBox.Name = "PictureBox"
-		Me.PictureBox.RightButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.Scroll
+		Me.PictureBox.RightButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.None
 		Me.PictureBox.Size = New System.Drawing.Size(272, 360)
 		Me.PictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Normal
 		Me.PictureBox.SourceRectangle = New System.Drawing.Rectangle(0, 0, 0, 0)
