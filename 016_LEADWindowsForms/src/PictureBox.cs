@@ -561,10 +561,14 @@ namespace LEAD.Windows.Forms
 			{
 				// The image rectangle is excluded, so only the area around the image is filled
 				// with the background.
+				// The state is restored afterwards because Mono hands the same Graphics, clip
+				// included, on to OnPaint.
+				System.Drawing.Drawing2D.GraphicsState state = e.Graphics.Save();
 				Region r = new Region(ClientRectangle);
 				r.Exclude(GetDstRectangle());
 				e.Graphics.Clip = r;
 				base.OnPaintBackground(e);
+				e.Graphics.Restore(state);
 			}
 		}
 

@@ -57,4 +57,17 @@ public class RubberBandTests
         box.Image = null;
         Assert.Equal(Rectangle.Empty, box.SourceRectangle);
     }
+
+    [Fact]
+    public void PaintDrawsTheImageAndErasesOnlyAroundIt()
+    {
+        LEAD.Windows.Forms.PictureBox box = new LEAD.Windows.Forms.PictureBox { Size = new Size(100, 100), BackColor = Color.Blue, AutoScroll = false };
+        Bitmap image = new Bitmap(50, 50);
+        using (Graphics g = Graphics.FromImage(image)) g.Clear(Color.Red);
+        box.Image = image;
+        Bitmap shot = new Bitmap(100, 100);
+        box.DrawToBitmap(shot, new Rectangle(0, 0, 100, 100));
+        Assert.Equal(Color.Red.ToArgb(), shot.GetPixel(25, 25).ToArgb());
+        Assert.Equal(Color.Blue.ToArgb(), shot.GetPixel(75, 75).ToArgb());
+    }
 }
