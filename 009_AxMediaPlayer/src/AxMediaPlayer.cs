@@ -38,6 +38,13 @@ namespace AxMediaPlayer
         AxHost.ConnectionPointCookie cookie;
 
         /// <summary>
+        /// The control is hosted by its class id, the one in ClsidAttribute above.
+        /// </summary>
+        public AxMediaPlayer() : base("22d6f312-b0f6-11d0-94ab-0080c74c7e95")
+        {
+        }
+
+        /// <summary>
         /// Each property below reads or writes the component's value on every access. This class
         /// does no caching and no validation, so range rules, such as a position past Duration, are
         /// left entirely to the component. Hidden serialization stops the Windows Forms designer

@@ -179,6 +179,13 @@ namespace AxAMovie
         private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
         
         /// <summary>
+        /// hosts the control by its class id
+        /// </summary>
+        public AxActiveMovie() : base("05589fa1-c356-11ce-bf01-00aa0055595a")
+        {
+        }
+        
+        /// <summary>
         /// DActiveMovieEvents_ScriptCommandEventHandler Event Delegate
         /// </summary>
         private DActiveMovieEvents2_ScriptCommandEventHandler eDActiveMovieEvents2_ScriptCommandEventHandler;
