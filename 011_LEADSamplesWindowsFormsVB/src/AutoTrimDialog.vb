@@ -54,8 +54,8 @@ Public Class AutoTrimDialog
             m_max = 244
 
          Case Mode.Posterize
-            Me.Text = "Poesetrize"
-            Label1.Text = "&Lavel per color plane"
+            Me.Text = "Posterize"
+            Label1.Text = "&Level per color plane"
             m_thresholdName = "Level"
             m_min = 2
             m_max = 64

@@ -711,7 +711,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 			this.pictureBox.BorderStyle = System.Windows.Forms.BorderStyle.None;
 			this.pictureBox.Clip = null;
 			this.pictureBox.Image = null;
-			this.pictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.Pointer;
+			this.pictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.None;
 			this.pictureBox.Location = new System.Drawing.Point(192, 144);
 			this.pictureBox.Name = "pictureBox";
 			this.pictureBox.RightButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.None;
@@ -799,8 +799,8 @@ namespace LEAD.Samples.Windows.Forms.CS
 			menuFileSep2.Visible = enable;
 			menuViewZoom.Visible = enable;
 			menuViewModeNormal.Checked = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Normal;
-			menuViewModeStretch.Checked = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Stretch;
-			menuViewModeFit.Checked = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Fit;
+			menuViewModeStretch.Checked = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.StretchImage;
+			menuViewModeFit.Checked = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.FitImage;
 			// Zoom only applies in Normal mode, because Stretch and Fit size the picture to the
 			// control.
 			menuViewZoom.Enabled = pictureBox.SizeMode == LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Normal;
@@ -1067,7 +1067,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 		private void menuViewModeStretch_Click(object sender, System.EventArgs e)
 		{
 			// update the picture size
-			pictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Stretch;
+			pictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.StretchImage;
 
 			// update my menu
 			UpdateMyMenu();
@@ -1076,7 +1076,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 		private void menuViewModeFit_Click(object sender, System.EventArgs e)
 		{
 			// update the picture size
-			pictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Fit;
+			pictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.FitImage;
 
 			// update my menu
 			UpdateMyMenu();
