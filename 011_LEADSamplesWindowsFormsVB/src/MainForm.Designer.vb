@@ -465,10 +465,10 @@ Partial Public Class MainForm
         Me.pictureBox.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.pictureBox.Clip = Nothing
         Me.pictureBox.Image = Nothing
-        Me.pictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.Magnifier
+        Me.pictureBox.LeftButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.None
         Me.pictureBox.Location = New System.Drawing.Point(248, 152)
         Me.pictureBox.Name = "pictureBox"
-        Me.pictureBox.RightButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.PanImage
+        Me.pictureBox.RightButtonInteractiveMode = LEAD.Windows.Forms.PictureBox.InteractiveMode.None
         Me.pictureBox.Size = New System.Drawing.Size(280, 288)
         Me.pictureBox.SizeMode = LEAD.Windows.Forms.PictureBox.PictureBoxSizeMode.Normal
         Me.pictureBox.SourceRectangle = New System.Drawing.Rectangle(0, 0, 0, 0)

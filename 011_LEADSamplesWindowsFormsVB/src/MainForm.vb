@@ -395,7 +395,7 @@ Partial Public Class MainForm
             ' Color.White sit where the any-angle call passes dialog.m_resize and
             ' dialog.m_backColor.
             Dim newImage As Image = m_imageProcessing.Rotate(pictureBox.Image, 90 * 100, _
-                ImageProcessing.SizeFlags.Default, True, Color.White, Nothing)
+                ImageProcessing.SizeFlags.NotResize, True, Color.White, Nothing)
 
             If (Not newImage Is Nothing) Then
                 pictureBox.Image = newImage
@@ -415,7 +415,7 @@ Partial Public Class MainForm
         Try
             ' 180 degrees goes in as 18000; the other arguments match the 90-degree call.
             Dim newImage As Image = m_imageProcessing.Rotate(pictureBox.Image, 180 * 100, _
-                ImageProcessing.SizeFlags.Default, True, Color.White, Nothing)
+                ImageProcessing.SizeFlags.NotResize, True, Color.White, Nothing)
 
             If (Not newImage Is Nothing) Then
                 pictureBox.Image = newImage
@@ -435,7 +435,7 @@ Partial Public Class MainForm
         Try
             ' 270 degrees goes in as 27000; the other arguments match the 90-degree call.
             Dim newImage As Image = m_imageProcessing.Rotate(pictureBox.Image, 270 * 100, _
-            ImageProcessing.SizeFlags.Default, True, Color.White, Nothing)
+            ImageProcessing.SizeFlags.NotResize, True, Color.White, Nothing)
 
             If (Not newImage Is Nothing) Then
                 pictureBox.Image = newImage
@@ -466,7 +466,7 @@ Partial Public Class MainForm
 
             Try
                 Dim newImage As Image = m_imageProcessing.Rotate(pictureBox.Image, dialog.m_angle * 100, _
-                    ImageProcessing.SizeFlags.Default, dialog.m_resize, dialog.m_backColor, Nothing)
+                    ImageProcessing.SizeFlags.NotResize, dialog.m_resize, dialog.m_backColor, Nothing)
 
                 If (Not newImage Is Nothing) Then
                     pictureBox.Image = newImage
@@ -579,7 +579,7 @@ Partial Public Class MainForm
 
             Try
                 Dim newImage As Image = m_imageProcessing.Size(pictureBox.Image, dialog.m_width, dialog.m_height, _
-                    ImageProcessing.SizeFlags.Default, Nothing)
+                    ImageProcessing.SizeFlags.NotResize, Nothing)
 
                 If (Not newImage Is Nothing) Then
                     pictureBox.Image = newImage
@@ -595,7 +595,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Same as Resize but with SizeFlags.Fast.
+    ''' Same as Resize but with SizeFlags.Resample.
     ''' </summary>
     Private Sub menuImageResample_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImageResample.Click
         Dim dialog As New ResizeDialog()
@@ -609,7 +609,7 @@ Partial Public Class MainForm
 
             Try
                 Dim newImage As Image = m_imageProcessing.Size(pictureBox.Image, dialog.m_width, dialog.m_height, _
-                    ImageProcessing.SizeFlags.Fast, Nothing)
+                    ImageProcessing.SizeFlags.Resample, Nothing)
 
                 If (Not newImage Is Nothing) Then
                     pictureBox.Image = newImage
@@ -625,7 +625,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Same as Resize but with SizeFlags.HighQuality.
+    ''' Same as Resize but with SizeFlags.Smooth.
     ''' </summary>
     Private Sub menuImageBicubicResize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImageBicubicResize.Click
         Dim dialog As New ResizeDialog()
@@ -639,7 +639,7 @@ Partial Public Class MainForm
 
             Try
                 Dim newImage As Image = m_imageProcessing.Size(pictureBox.Image, dialog.m_width, dialog.m_height, _
-                    ImageProcessing.SizeFlags.HighQuality, Nothing)
+                    ImageProcessing.SizeFlags.Smooth, Nothing)
 
                 If (Not newImage Is Nothing) Then
                     pictureBox.Image = newImage
@@ -825,7 +825,7 @@ Partial Public Class MainForm
                     Case 3
                         channel = ImageProcessing.Channel.Blue
                     Case Else
-                        channel = ImageProcessing.Channel.All
+                        channel = ImageProcessing.Channel.RGB
                 End Select
 
                 Dim newImage As Image = m_imageProcessing.AddNoise(pictureBox.Image, dialog.m_level, channel, Nothing)
@@ -866,7 +866,7 @@ Partial Public Class MainForm
                     Case 1
                         direction = ImageProcessing.Direction.East
                     Case 2
-                        direction = ImageProcessing.Direction.NortEast
+                        direction = ImageProcessing.Direction.NorthEast
                     Case 3
                         direction = ImageProcessing.Direction.North
                     Case 4
@@ -942,21 +942,21 @@ Partial Public Class MainForm
                 ' never sets, gives NorthWest.
                 Select Case dialog.m_filterValue
                     Case 1
-                        filter.SetType(SpatialFilter.Type.GradientNorth)
+                        filter.SetType(SpatialFilter.Type.GradientN)
                     Case 2
-                        filter.SetType(SpatialFilter.Type.GradientNortEast)
+                        filter.SetType(SpatialFilter.Type.GradientNE)
                     Case 3
-                        filter.SetType(SpatialFilter.Type.GradientEast)
+                        filter.SetType(SpatialFilter.Type.GradientE)
                     Case 4
-                        filter.SetType(SpatialFilter.Type.GradientSouthEast)
+                        filter.SetType(SpatialFilter.Type.GradientSE)
                     Case 5
-                        filter.SetType(SpatialFilter.Type.GradientSouth)
+                        filter.SetType(SpatialFilter.Type.GradientS)
                     Case 6
-                        filter.SetType(SpatialFilter.Type.GradientSouthWest)
+                        filter.SetType(SpatialFilter.Type.GradientSW)
                     Case 7
-                        filter.SetType(SpatialFilter.Type.GradientWest)
+                        filter.SetType(SpatialFilter.Type.GradientW)
                     Case Else
-                        filter.SetType(SpatialFilter.Type.GradientNorthWest)
+                        filter.SetType(SpatialFilter.Type.GradientNW)
                 End Select
 
                 newImage = m_imageProcessing.Spatial(pictureBox.Image, filter, Nothing)
@@ -1030,7 +1030,7 @@ Partial Public Class MainForm
                 ' Only 1 selects vertical; every other value gives the horizontal filter.
                 Select Case dialog.m_filterValue
                     Case 1
-                        filter.SetType(SpatialFilter.Type.SobelVertically)
+                        filter.SetType(SpatialFilter.Type.SobelVertical)
                     Case Else
                         filter.SetType(SpatialFilter.Type.SobelHorizontally)
                 End Select
@@ -1064,7 +1064,7 @@ Partial Public Class MainForm
                 ' Only 1 selects vertical; every other value gives the horizontal filter.
                 Select Case dialog.m_filterValue
                     Case 1
-                        filter.SetType(SpatialFilter.Type.PrewittVertically)
+                        filter.SetType(SpatialFilter.Type.PrewittVertical)
                     Case Else
                         filter.SetType(SpatialFilter.Type.PrewittHorizontally)
                 End Select
@@ -1099,11 +1099,11 @@ Partial Public Class MainForm
                 ' variant.
                 Select Case dialog.m_filterValue
                     Case 1
-                        filter.SetType(SpatialFilter.Type.ShiftAndDifferenceVertically)
+                        filter.SetType(SpatialFilter.Type.ShiftAndDiffVertical)
                     Case 2
-                        filter.SetType(SpatialFilter.Type.ShiftAndDifferenceHorizontally)
+                        filter.SetType(SpatialFilter.Type.ShiftAndDiffHorizontal)
                     Case Else
-                        filter.SetType(SpatialFilter.Type.ShiftAndDifferenceNorthWestSoutEast)
+                        filter.SetType(SpatialFilter.Type.ShiftAndDiffDiagonal)
                 End Select
 
                 newImage = m_imageProcessing.Spatial(pictureBox.Image, filter, Nothing)
@@ -1136,13 +1136,13 @@ Partial Public Class MainForm
                 ' variant.
                 Select Case dialog.m_filterValue
                     Case 1
-                        filter.SetType(SpatialFilter.Type.LineSegmentHorizontally)
+                        filter.SetType(SpatialFilter.Type.LineSegmentHorizontal)
                     Case 2
-                        filter.SetType(SpatialFilter.Type.LineSegmentVertically)
+                        filter.SetType(SpatialFilter.Type.LineSegmentVertical)
                     Case 3
-                        filter.SetType(SpatialFilter.Type.LineSegment45)
+                        filter.SetType(SpatialFilter.Type.LineSegmentLeftToRight)
                     Case Else
-                        filter.SetType(SpatialFilter.Type.LineSegment135)
+                        filter.SetType(SpatialFilter.Type.LineSegmentRightToLeft)
                 End Select
 
                 newImage = m_imageProcessing.Spatial(pictureBox.Image, filter, Nothing)
@@ -1182,7 +1182,7 @@ Partial Public Class MainForm
                     Case 3
                         filter.SetType(BinaryFilter.Type.Edge)
                     Case Else
-                        filter.SetType(BinaryFilter.Type.Square)
+                        filter.SetType(BinaryFilter.Type.B3_3)
                 End Select
 
                 Dim newImage As Image = m_imageProcessing.Binary(pictureBox.Image, filter, Nothing)
