@@ -565,7 +565,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The dialog starts at the current image size, which is why this needs an image. Resize,
-    ''' Resample and Bicubic Resize differ only in SizeFlags: Default, Fast and HighQuality.
+    ''' Resample and Bicubic Resize differ only in SizeFlags: NotResize, Resample and Smooth.
     ''' </summary>
     Private Sub menuImageResize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImageResize.Click
         Dim dialog As New ResizeDialog()
@@ -800,7 +800,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The dialog's m_channel index picks the channel: 1 Red, 2 Green, 3 Blue, and 0 or any
-    ''' other value All.
+    ''' other value RGB.
     ''' </summary>
     Private Sub menuImageEffectsAddNoise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImageEffectsAddNoise.Click
         Dim dialog As New AddNoiseDialog()
@@ -860,7 +860,7 @@ Partial Public Class MainForm
             Try
                 Dim direction As ImageProcessing.Direction
 
-                ' Indexes 1 to 7 run East, NortEast, North, NorthWest, West, SouthWest, South.
+                ' Indexes 1 to 7 run East, NorthEast, North, NorthWest, West, SouthWest, South.
                 ' 0, the starting value, and anything above 7 fall to SouthEast.
                 Select Case dialog.m_channel
                     Case 1
@@ -1132,7 +1132,7 @@ Partial Public Class MainForm
                 Dim newImage As Image
                 Dim filter As New SpatialFilter()
 
-                ' 1 gives horizontal, 2 vertical, 3 the 45 variant, and anything else the 135
+                ' 1 gives horizontal, 2 vertical, 3 the left-to-right variant, and anything else the right-to-left
                 ' variant.
                 Select Case dialog.m_filterValue
                     Case 1
@@ -1162,7 +1162,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Uses Binary rather than Spatial. 1 to 3 pick VerticalEdge1, VerticalEdge2 and Edge;
-    ''' anything else gives Square.
+    ''' anything else gives the 3x3 square B3_3.
     ''' </summary>
     Private Sub menuImageBinaryFiltersErosion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImageBinaryFiltersErosion.Click
         Dim dialog As New GradientDialog()
