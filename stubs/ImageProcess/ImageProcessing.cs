@@ -121,11 +121,7 @@ namespace LEAD.Drawing.Imaging.ImageProcess
             }
             if (angle == 0)
                 return Report(100) ? Write(px, w, h) : null;
-            Matrix matrix = new Matrix();
-            matrix.Translate(w / 2f, h / 2f);
-            matrix.Rotate(-angle / 100f);
-            matrix.Translate(-w / 2f, -h / 2f);
-            return Draw(image, w, h, matrix, SizeFlags.Resample, fillColor);
+            return Rotate(image, -angle, SizeFlags.Resample, false, fillColor, reserved);
         }
 
         /// <summary>Cuts away the border whose pixels differ from the top-left pixel by no more than
@@ -355,19 +351,20 @@ namespace LEAD.Drawing.Imaging.ImageProcess
                 for (int v = 0; v < 256; v++)
                     luts[channel][v] = total == lowest ? v : (int)((long)Math.Max(0, cumulative[v] - lowest) * 255 / (total - lowest));
             }
-            return Lut(image, luts[0], luts[1], luts[2]);
+            return Lut(px, w, h, luts[0], luts[1], luts[2]);
         }
 
         /// <summary>Stretches the range from the darkest to the brightest value over the full scale.</summary>
         public Image StretchIntensity(Image image, object reserved)
         {
             int w, h, low = 255, high = 0;
-            foreach (int c in Read(image, out w, out h))
+            int[] px = Read(image, out w, out h);
+            foreach (int c in px)
             {
                 low = Math.Min(low, Math.Min(R(c), Math.Min(G(c), B(c))));
                 high = Math.Max(high, Math.Max(R(c), Math.Max(G(c), B(c))));
             }
-            return Lut(image, v => high == low ? v : (v - low) * 255 / (high - low));
+            return Lut(px, w, h, v => high == low ? v : (v - low) * 255 / (high - low));
         }
 
         /// <summary>Applies the gamma gamma / 100 (1 to 499 for 0.01 to 4.99); above 100 brightens.</summary>
@@ -395,7 +392,7 @@ namespace LEAD.Drawing.Imaging.ImageProcess
             foreach (int c in px)
                 sum += Luminance(c);
             int mean = (int)(sum / px.Length);
-            return Lut(image, v => mean + (v - mean) * (1000 + change) / 1000);
+            return Lut(px, w, h, v => mean + (v - mean) * (1000 + change) / 1000);
         }
 
         /// <summary>Inverts the values above threshold.</summary>
@@ -450,7 +447,12 @@ namespace LEAD.Drawing.Imaging.ImageProcess
         Image Pixels(Image image, Func<int, int> map)
         {
             int w, h;
-            int[] px = Read(image, out w, out h);
+            return Pixels(Read(image, out w, out h), w, h, map);
+        }
+
+        /// <summary>Maps pixels already read from an image, in place, into a new image.</summary>
+        Image Pixels(int[] px, int w, int h, Func<int, int> map)
+        {
             bool done = Rows(h, y =>
             {
                 for (int x = 0; x < w; x++)
@@ -461,15 +463,21 @@ namespace LEAD.Drawing.Imaging.ImageProcess
 
         Image Lut(Image image, Func<int, int> map)
         {
+            int w, h;
+            return Lut(Read(image, out w, out h), w, h, map);
+        }
+
+        Image Lut(int[] px, int w, int h, Func<int, int> map)
+        {
             int[] lut = new int[256];
             for (int v = 0; v < 256; v++)
                 lut[v] = map(v);
-            return Lut(image, lut, lut, lut);
+            return Lut(px, w, h, lut, lut, lut);
         }
 
-        Image Lut(Image image, int[] red, int[] green, int[] blue)
+        Image Lut(int[] px, int w, int h, int[] red, int[] green, int[] blue)
         {
-            return Pixels(image, c => Argb(A(c), red[R(c)], green[G(c)], blue[B(c)]));
+            return Pixels(px, w, h, c => Argb(A(c), red[R(c)], green[G(c)], blue[B(c)]));
         }
 
         Image Hsv(Image image, Func<double, double, double> hueMap, Func<double, double, double> saturationMap)
