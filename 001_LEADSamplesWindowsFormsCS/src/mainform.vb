@@ -12,7 +12,7 @@ Public Class MainForm
 
     ' Instantiate the RubberBand Class
     Private m_rubberBand As LEAD.Windows.Forms.RubberBand = New LEAD.Windows.Forms.RubberBand
-    Private m_customColors(16) As Integer
+    Private m_customColors(15) As Integer
     Private m_leftButtonColor As Color = New Color
     Private m_rightButtonColor As Color = New Color
     Private m_rectangleList As ArrayList = New ArrayList

@@ -11,4 +11,12 @@ Public Class MainFormTests
 		form.Close()
 		Assert.Single(rectangles)
 	End Sub
+
+	<Fact>
+	Public Sub ColorDialogsTakeTheFormsCustomColors()
+		Dim form As New LEAD.Samples.Windows.Forms.CS.MainForm()
+		Dim dialog As New ColorDialog()
+		dialog.CustomColors = CType(form.GetType().GetField("m_customColors", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), Integer())
+		Assert.Equal(16, dialog.CustomColors.Length)
+	End Sub
 End Class

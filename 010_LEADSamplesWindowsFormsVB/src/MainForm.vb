@@ -419,5 +419,5 @@ Public Class MainForm
 	''' This is the 1-based filter index of the last successful save dialog.
 	''' </summary>
 	Private m_filterIndex As Integer
-	Private m_customColors As Integer() = New Integer(16) {}
+	Private m_customColors As Integer() = New Integer(15) {}
 End Class 'MainForm

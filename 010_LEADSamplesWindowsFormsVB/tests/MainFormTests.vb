@@ -48,4 +48,12 @@ Public Class MainFormTests
 		Assert.True(box.Zoom > 2.0, box.Zoom.ToString())
 		form.Close()
 	End Sub
+
+	<Fact>
+	Public Sub BackColorDialogTakesTheFormsCustomColors()
+		Dim dialog As New ColorDialog()
+		dialog.CustomColors = CType(form.GetType().GetField("m_customColors", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), Integer())
+		Assert.Equal(16, dialog.CustomColors.Length)
+		form.Close()
+	End Sub
 End Class
