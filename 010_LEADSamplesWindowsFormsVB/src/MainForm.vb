@@ -33,6 +33,7 @@ Public Class MainForm
 		' the Fixed3D item starts checked.
 		PictureBox.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
 		UpdateMyMenu
+		PictureBox.Bounds = Me.ClientRectangle
 	End Sub
 
 	''' <summary>

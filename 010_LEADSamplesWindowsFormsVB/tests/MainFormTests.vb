@@ -15,6 +15,12 @@ Public Class MainFormTests
 	End Sub
 
 	<Fact>
+	Public Sub PictureBoxFillsTheClientAreaAfterStart()
+		Assert.Equal(form.ClientRectangle, box.Bounds)
+		form.Close()
+	End Sub
+
+	<Fact>
 	Public Sub SizeModeMenusSetTheModeAndCloseClearsTheImage()
 		Click("menuViewSizeModeFitImage_Click")
 		Assert.Equal(LEADPictureBox.PictureBoxSizeMode.FitImage, box.SizeMode)

@@ -47,6 +47,7 @@ Partial Public Class MainForm
         ' The form opens with no image, so this hides the Save, Close, Image and Color entries
         ' from the start.
         UpdateMyMenu()
+        MainForm_Resize(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>

@@ -66,6 +66,12 @@ Public Class MainFormTests
 	End Function
 
 	<Fact>
+	Public Sub CancelSitsInTheBottomRightCornerAfterStart()
+		Dim cancel As Control = Find(form, "buttonCancel")
+		Assert.Equal(form.ClientSize, New Size(cancel.Right, cancel.Bottom))
+	End Sub
+
+	<Fact>
 	Public Sub FlipTurnsTheImageUpsideDown()
 		Click("menuImageFlip_Click")
 		Assert.Equal(Color.Blue.ToArgb(), Pixel(0, 0))

@@ -734,6 +734,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 			this.Name = "MainForm";
 			this.Text = "MainForm";
 			this.Resize += new System.EventHandler(this.MainForm_Resize);
+			this.Load += new System.EventHandler(this.MainForm_Resize);
 			this.Closing += new CancelEventHandler(this.MainForm_Closing);
 			this.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.MainForm_KeyPress);
 			this.ResumeLayout(false);

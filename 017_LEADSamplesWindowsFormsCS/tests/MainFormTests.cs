@@ -84,6 +84,13 @@ public class MainFormTests : IDisposable
     }
 
     [Fact]
+    public void CancelSitsInTheBottomRightCornerAfterStart()
+    {
+        Control cancel = (Control)Field(form, "buttonCancel");
+        Assert.Equal(form.ClientSize, new Size(cancel.Right, cancel.Bottom));
+    }
+
+    [Fact]
     public void FlipTurnsTheImageUpsideDown()
     {
         Click("menuImageFlip_Click");
