@@ -92,10 +92,10 @@ namespace LEAD.Samples.Windows.Forms.CS
 					Set("Laplacian Filter", "Filter 1", "Filter 2", "Filter 3", "Diagonal", "Horizontal", "Vertical");
 					break;
 				case Mode.Sobel:
-					Set("Sobel Filter", "Horizontal", "Vertical");
+					Set("Sobel Filter", "Vertical", "Directional");
 					break;
 				case Mode.Prewitt:
-					Set("Prewitt Filter", "Horizontal", "Vertical");
+					Set("Prewitt Filter", "Vertical", "Directional");
 					break;
 				case Mode.ShiftAndDifference:
 					Set("Shift And Difference Filter", "Diagonal", "Horizontal", "Vertical");
@@ -104,10 +104,10 @@ namespace LEAD.Samples.Windows.Forms.CS
 					Set("Line Segment Filter", "Horizontal", "Vertical", "Left to Right", "Right to Left");
 					break;
 				case Mode.Erosion:
-					Set("Erosion Filter", "Omnidirectional", "Horizontal", "Vertical", "Diagonal");
+					Set("Erosion Filter", "3x3", "5x5", "7x7", "9x9");
 					break;
 				case Mode.Dilation:
-					Set("Dilation Filter", "Omnidirectional", "Horizontal", "Vertical", "Diagonal");
+					Set("Dilation Filter", "11x11", "13x13", "15x15", "17x17");
 					break;
 			}
 			comboBox1.SelectedIndex = m_filterValue;

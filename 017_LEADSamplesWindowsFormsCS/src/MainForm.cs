@@ -737,6 +737,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 			this.Load += new System.EventHandler(this.MainForm_Resize);
 			this.Closing += new CancelEventHandler(this.MainForm_Closing);
 			this.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.MainForm_KeyPress);
+			this.pictureBox.KeyPress += new System.Windows.Forms.KeyPressEventHandler(this.pictureBox_KeyPress);
 			this.ResumeLayout(false);
 
 		}

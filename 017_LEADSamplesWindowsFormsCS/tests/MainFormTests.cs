@@ -78,6 +78,23 @@ public class MainFormTests : IDisposable
         };
     }
 
+    static Action<Form> Pick(string entry)
+    {
+        return dialog =>
+        {
+            ComboBox list = (ComboBox)Field(dialog, "comboBox1");
+            list.SelectedIndex = list.Items.IndexOf(entry);
+            ((Button)Field(dialog, "buttonOk")).PerformClick();
+        };
+    }
+
+    static void AssertSamePixels(Image expected, Image actual)
+    {
+        for (int y = 0; y < expected.Height; y++)
+            for (int x = 0; x < expected.Width; x++)
+                Assert.Equal(((Bitmap)expected).GetPixel(x, y), ((Bitmap)actual).GetPixel(x, y));
+    }
+
     Color Pixel(int x, int y)
     {
         return ((Bitmap)box.Image).GetPixel(x, y);
@@ -132,6 +149,32 @@ public class MainFormTests : IDisposable
         Click("menuColorInvert_Click");
         Assert.Same(before, box.Image);
         Assert.Equal(0, ((ProgressBar)Field(form, "progressBar")).Value);
+    }
+
+    [Fact]
+    public void EscapeOnThePictureBoxStopsTheRunningCommand()
+    {
+        Image before = box.Image;
+        ImageProcessing processing = (ImageProcessing)Field(form, "m_imageProcessing");
+        processing.OnProgress += (sender, e) => { if (e.Percentage == 50) typeof(Control).GetMethod("OnKeyPress", Private).Invoke(box, new object[] { new KeyPressEventArgs((char)Keys.Escape) }); };
+        Click("menuColorInvert_Click");
+        Assert.Same(before, box.Image);
+    }
+
+    [Fact]
+    public void FilterDialogEntriesApplyTheFiltersTheyName()
+    {
+        Image before = box.Image;
+        SpatialFilter sobel = new SpatialFilter();
+        sobel.SetType(SpatialFilter.Type.SobelVertical);
+        Answering("menuImageSpatialFiltersSobel_Click", Step("GradientDialog", Pick("Vertical")));
+        AssertSamePixels(new ImageProcessing().Spatial(before, sobel, null), box.Image);
+
+        box.Image = before;
+        BinaryFilter erosion = new BinaryFilter();
+        erosion.SetType(BinaryFilter.Type.B5_5);
+        Answering("menuImageBinaryFilterErosion_Click", Step("GradientDialog", Pick("5x5")));
+        AssertSamePixels(new ImageProcessing().Binary(before, erosion, null), box.Image);
     }
 
     [Fact]
