@@ -939,22 +939,22 @@ Partial Public Class MainForm
             Try
                 Dim newImage As Image
                 Dim filter As New SpatialFilter()
-                ' 1 to 7 run clockwise from North. Any other value, including one the dialog
-                ' never sets, gives NorthWest.
+                ' 0 to 6 run clockwise from North, as the dialog lists them. Any other value
+                ' gives NorthWest.
                 Select Case dialog.m_filterValue
-                    Case 1
+                    Case 0
                         filter.SetType(SpatialFilter.Type.GradientN)
-                    Case 2
+                    Case 1
                         filter.SetType(SpatialFilter.Type.GradientNE)
-                    Case 3
+                    Case 2
                         filter.SetType(SpatialFilter.Type.GradientE)
-                    Case 4
+                    Case 3
                         filter.SetType(SpatialFilter.Type.GradientSE)
-                    Case 5
+                    Case 4
                         filter.SetType(SpatialFilter.Type.GradientS)
-                    Case 6
+                    Case 5
                         filter.SetType(SpatialFilter.Type.GradientSW)
-                    Case 7
+                    Case 6
                         filter.SetType(SpatialFilter.Type.GradientW)
                     Case Else
                         filter.SetType(SpatialFilter.Type.GradientNW)
@@ -1133,14 +1133,14 @@ Partial Public Class MainForm
                 Dim newImage As Image
                 Dim filter As New SpatialFilter()
 
-                ' 1 gives horizontal, 2 vertical, 3 the left-to-right variant, and anything else the right-to-left
+                ' 0 gives horizontal, 1 vertical, 2 the left-to-right variant, and anything else the right-to-left
                 ' variant.
                 Select Case dialog.m_filterValue
-                    Case 1
+                    Case 0
                         filter.SetType(SpatialFilter.Type.LineSegmentHorizontal)
-                    Case 2
+                    Case 1
                         filter.SetType(SpatialFilter.Type.LineSegmentVertical)
-                    Case 3
+                    Case 2
                         filter.SetType(SpatialFilter.Type.LineSegmentLeftToRight)
                     Case Else
                         filter.SetType(SpatialFilter.Type.LineSegmentRightToLeft)

@@ -61,6 +61,29 @@ Public Class MainFormTests
 		End Sub
 	End Function
 
+	Private Shared Function Pick(ByVal entry As String) As Action(Of Form)
+		Return Sub(dialog)
+			CType(Find(dialog, "ComboBox1"), ComboBox).SelectedItem = entry
+			CType(Find(dialog, "buttonOk"), Button).PerformClick()
+		End Sub
+	End Function
+
+	Private Sub AssertAppliesFilter(ByVal handler As String, ByVal entry As String, ByVal type As SpatialFilter.Type)
+		Dim before As Image = box.Image
+		Dim filter As New SpatialFilter()
+		filter.SetType(type)
+		Dim answers As New Dictionary(Of String, Action(Of Form))
+		answers("GradientDialog") = Pick(entry)
+		Answering(handler, answers)
+		Dim expected As Bitmap = CType(New ImageProcessing().Spatial(before, filter, Nothing), Bitmap)
+		For y As Integer = 0 To expected.Height - 1
+			For x As Integer = 0 To expected.Width - 1
+				Assert.Equal(expected.GetPixel(x, y), CType(box.Image, Bitmap).GetPixel(x, y))
+			Next
+		Next
+		box.Image = before
+	End Sub
+
 	Private Function Pixel(ByVal x As Integer, ByVal y As Integer) As Integer
 		Return CType(box.Image, Bitmap).GetPixel(x, y).ToArgb()
 	End Function
@@ -111,6 +134,15 @@ Public Class MainFormTests
 		Click("menuColorInvert_Click")
 		Assert.Same(before, box.Image)
 		Assert.Equal(0, CType(Find(form, "progressBar"), ProgressBar).Value)
+	End Sub
+
+	<Fact>
+	Public Sub GradientAndLineSegmentEntriesApplyTheFiltersTheyName()
+		Using graphics As Graphics = Graphics.FromImage(box.Image)
+			graphics.FillEllipse(Brushes.Yellow, 5, 3, 20, 22)
+		End Using
+		AssertAppliesFilter("menuImageSpatialFiltersGradient_Click", "North", SpatialFilter.Type.GradientN)
+		AssertAppliesFilter("menuImageSpatialFiltersLineSegment_Click", "Horizontal", SpatialFilter.Type.LineSegmentHorizontal)
 	End Sub
 
 	<Fact>
