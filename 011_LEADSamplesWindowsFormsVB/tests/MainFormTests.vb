@@ -78,7 +78,7 @@ Public Class MainFormTests
 		Dim expected As Bitmap = CType(New ImageProcessing().Spatial(before, filter, Nothing), Bitmap)
 		For y As Integer = 0 To expected.Height - 1
 			For x As Integer = 0 To expected.Width - 1
-				Assert.Equal(expected.GetPixel(x, y), CType(box.Image, Bitmap).GetPixel(x, y))
+				Assert.Equal(expected.GetPixel(x, y).ToArgb(), Pixel(x, y))
 			Next
 		Next
 		box.Image = before
