@@ -78,6 +78,7 @@ Public Class MainForm
         If dialog.ShowDialog(Me) = DialogResult.OK Then
             Me.m_rubberBand(MouseButtons.Left) = dialog.ButtonOptions
         End If
+        dialog.Dispose()
     End Sub
 
     Private Sub menuOptionsLeftMouseButtonColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuOptionsLeftMouseButtonColor.Click
@@ -85,13 +86,15 @@ Public Class MainForm
 
         colorDialog.AllowFullOpen = True
         colorDialog.AnyColor = True
-        ' The same array seeds both colour dialogs, so both buttons offer the same custom colour
-        ' set.
+        ' The dialog works on a copy of the array, so the custom colours are read back after it
+        ' closes, and both buttons offer the same custom colour set.
         colorDialog.CustomColors = m_customColors
         colorDialog.Color = m_leftButtonColor
         If colorDialog.ShowDialog() = DialogResult.OK Then
             m_leftButtonColor = colorDialog.Color
         End If
+        m_customColors = colorDialog.CustomColors
+        colorDialog.Dispose()
     End Sub
     Private Sub menuOptionsRightMouseButtonOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuOptionsRightMouseButtonOptions.Click
         Dim dialog As New ButtonOptionsDialog
@@ -100,6 +103,7 @@ Public Class MainForm
         If dialog.ShowDialog(Me) = DialogResult.OK Then
             Me.m_rubberBand(MouseButtons.Right) = dialog.ButtonOptions
         End If
+        dialog.Dispose()
     End Sub
 
 
@@ -113,6 +117,8 @@ Public Class MainForm
         If colorDialog.ShowDialog() = DialogResult.OK Then
             m_rightButtonColor = colorDialog.Color
         End If
+        m_customColors = colorDialog.CustomColors
+        colorDialog.Dispose()
     End Sub
 
     Private Sub menuOptionsClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuOptionsClear.Click
@@ -168,11 +174,14 @@ Public Class MainForm
         For i = 0 To m_rectangleList.Count - 1
             Dim drawRect As DrawRectangle = CType(m_rectangleList(i), DrawRectangle)
 
-            e.Graphics.DrawRectangle(New Pen(drawRect.c), drawRect.r)
+            Using pen As New Pen(drawRect.c)
+                e.Graphics.DrawRectangle(pen, drawRect.r)
+            End Using
         Next i
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
         'Reset ClipRectangle to avoid rectangles out of client area 
         Dim rect As Rectangle = Me.ClientRectangle
         ' Tracking is kept off the status bar. With the designer's 456x461 client area and a
@@ -190,6 +199,7 @@ Public Class MainForm
         Dim about As New AboutDialog
 
         about.ShowDialog(Me)
+        about.Dispose()
     End Sub
 
 #End Region

@@ -13,6 +13,20 @@ Public Class MainFormTests
 	End Sub
 
 	<Fact>
+	Public Sub ResizedMainFormRaisesResizeAndKeepsTheStatusBarAtTheBottom()
+		Dim form As New LEAD.Samples.Windows.Forms.CS.MainForm()
+		form.Show()
+		Dim resized As Boolean = False
+		AddHandler form.Resize, Sub(sender, e) resized = True
+		form.ClientSize = New Drawing.Size(form.ClientSize.Width + 100, form.ClientSize.Height + 100)
+		Assert.True(resized)
+		Dim statusBar As Control = form.Controls("statusBar")
+		Assert.Equal(form.ClientSize.Height, statusBar.Bottom)
+		Assert.Equal(form.ClientSize.Width, statusBar.Width)
+		form.Close()
+	End Sub
+
+	<Fact>
 	Public Sub ColorDialogsTakeTheFormsCustomColors()
 		Dim form As New LEAD.Samples.Windows.Forms.CS.MainForm()
 		Dim dialog As New ColorDialog()
