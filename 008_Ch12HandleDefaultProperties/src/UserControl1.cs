@@ -59,14 +59,15 @@ namespace Ch12_HandleDefaultProperties
 
         protected override void OnPaint(PaintEventArgs e)
         {
-            // The gradient spans only the clip rectangle, so a partial repaint draws the full
-            // black-to-colour ramp within just that area.
+            // The gradient spans the whole client area and only the clip rectangle is filled, so
+            // a partial repaint matches the rest of the ramp.
             LinearGradientBrush b = new LinearGradientBrush(
-                              e.ClipRectangle,
+                              this.ClientRectangle,
                               Color.Black,
                               myBackColor, LinearGradientMode.Vertical);
 
             e.Graphics.FillRectangle(b, e.ClipRectangle);
+            b.Dispose();
         }
 
 

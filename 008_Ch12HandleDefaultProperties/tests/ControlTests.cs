@@ -5,11 +5,11 @@ using Xunit;
 
 public class ControlTests
 {
-    static void Paint(Control control, Bitmap bitmap)
+    static void Paint(Control control, Bitmap bitmap, int clipTop = 0)
     {
         using (Graphics g = Graphics.FromImage(bitmap))
             typeof(Control).GetMethod("OnPaint", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
-                .Invoke(control, new object[] { new PaintEventArgs(g, new Rectangle(Point.Empty, bitmap.Size)) });
+                .Invoke(control, new object[] { new PaintEventArgs(g, new Rectangle(0, clipTop, bitmap.Width, bitmap.Height - clipTop)) });
     }
 
     [Fact]
@@ -24,6 +24,9 @@ public class ControlTests
         Assert.True(top.R < 8 && top.G < 8 && top.B < 8, top.ToString());
         Color bottom = bitmap.GetPixel(10, bitmap.Height - 1);
         Assert.True(bottom.G > 190 && bottom.B > 240, bottom.ToString());
+        Paint(control, bitmap, bitmap.Height / 2);
+        Color middle = bitmap.GetPixel(10, bitmap.Height / 2);
+        Assert.True(middle.G > 80 && middle.G < 120, middle.ToString());
     }
 
     [Fact]
