@@ -41,12 +41,13 @@ namespace LEAD.Windows.Forms
 			VScroll = false;
 			m_rubberBand.Owner = this;
 			// RubberBandButtonOptions is a struct, so the option is read, changed and written
-			// back; changing the returned copy alone would not reach the rubber band.
+			// back; changing the returned copy alone would not reach the rubber band. The
+			// defaults follow the modes: Left zooms to a rectangle, Right does nothing.
 			RubberBandButtonOptions opt = m_rubberBand[MouseButtons.Left];
-			opt.Enabled = false;
+			opt.Enabled = true;
 			m_rubberBand[MouseButtons.Left] = opt;
 			opt = m_rubberBand[MouseButtons.Right];
-			opt.Enabled = true;
+			opt.Enabled = false;
 			m_rubberBand[MouseButtons.Right] = opt;
 			// Setting Owner above subscribes the rubber band to this control's mouse and focus
 			// events.
@@ -569,6 +570,7 @@ namespace LEAD.Windows.Forms
 				e.Graphics.Clip = r;
 				base.OnPaintBackground(e);
 				e.Graphics.Restore(state);
+				r.Dispose();
 			}
 		}
 
@@ -601,6 +603,7 @@ namespace LEAD.Windows.Forms
 					pen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot;
 
 					gfx.DrawRectangle(pen, bounds);
+					pen.Dispose();
 				}
 			}
 		}
@@ -789,6 +792,8 @@ namespace LEAD.Windows.Forms
 								// pixels under later zoom and scroll.
 								pt1 = PictureToClient(pt1);
 								pt2 = PictureToClient(pt2);
+								if(Clip != null)
+									Clip.Dispose();
 								Clip = new Region(new Rectangle(pt1.X,
 									pt1.Y,
 									pt2.X - pt1.X,

@@ -156,8 +156,15 @@ namespace LEAD.Windows.Forms
 			}
 			set
 			{
-				// Each assignment subscribes to that owner's events; a null owner throws
-				// NullReferenceException.
+				// Each assignment moves the subscriptions from the previous owner to this one; a
+				// null owner throws NullReferenceException.
+				if(m_owner != null)
+				{
+					m_owner.MouseDown -= new MouseEventHandler(OnMouseDown);
+					m_owner.MouseMove -= new MouseEventHandler(OnMouseMove);
+					m_owner.MouseUp -= new MouseEventHandler(OnMouseUp);
+					m_owner.LostFocus -= new System.EventHandler(OnLostFocus);
+				}
 				m_owner = value;
 				m_owner.MouseDown += new MouseEventHandler(OnMouseDown);
 				m_owner.MouseMove += new MouseEventHandler(OnMouseMove);

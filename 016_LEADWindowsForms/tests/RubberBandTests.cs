@@ -47,6 +47,24 @@ public class RubberBandTests
     }
 
     [Fact]
+    public void DefaultPictureBoxZoomsOnALeftDragAndIgnoresARightDrag()
+    {
+        LEAD.Windows.Forms.PictureBox box = new LEAD.Windows.Forms.PictureBox { Size = new Size(100, 100), AutoScroll = false };
+        box.Image = new Bitmap(100, 100);
+        foreach (MouseButtons button in new[] { MouseButtons.Right, MouseButtons.Left })
+        {
+            Assert.Equal(1.0, box.Zoom);
+            foreach (string name in new[] { "OnMouseDown", "OnMouseMove", "OnMouseUp" })
+            {
+                int at = name == "OnMouseDown" ? 10 : 60;
+                typeof(Control).GetMethod(name, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                    .Invoke(box, new object[] { new MouseEventArgs(button, 1, at, at, 0) });
+            }
+        }
+        Assert.True(box.Zoom > 1.5, box.Zoom.ToString());
+    }
+
+    [Fact]
     public void ImageSetterSetsSourceRectangleAndAutoSize()
     {
         LEAD.Windows.Forms.PictureBox box = new LEAD.Windows.Forms.PictureBox();
