@@ -302,6 +302,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 				// apply new left mouse button options
 				m_rubberBand[System.Windows.Forms.MouseButtons.Left] = buttonOptionsDialog.ButtonOptions;
 			}
+			buttonOptionsDialog.Dispose();
 		}
 		
 		/// <summary>
@@ -313,7 +314,8 @@ namespace LEAD.Samples.Windows.Forms.CS
 			System.Windows.Forms.ColorDialog colorDialog = new System.Windows.Forms.ColorDialog();
 			colorDialog.AllowFullOpen = true;
 			colorDialog.AnyColor = true;
-			// Both color dialogs start from the same m_customColors array.
+			// Both color dialogs start from the same m_customColors array; the dialog works on a
+			// copy, so the custom colors are read back after it closes.
 			colorDialog.CustomColors = m_customColors;
 			colorDialog.Color = m_leftButtonColor;
 			
@@ -323,6 +325,8 @@ namespace LEAD.Samples.Windows.Forms.CS
 				// apply new left mouse button color
 				m_leftButtonColor = colorDialog.Color;
 			}
+			m_customColors = colorDialog.CustomColors;
+			colorDialog.Dispose();
 		}
 		
 		/// <summary>
@@ -338,6 +342,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 				// apply new right mouse button options
 				m_rubberBand[System.Windows.Forms.MouseButtons.Right] = buttonOptionsDialog.ButtonOptions;
 			}
+			buttonOptionsDialog.Dispose();
 		}
 		
 		/// <summary>
@@ -357,6 +362,8 @@ namespace LEAD.Samples.Windows.Forms.CS
 				// apply new right mouse button color
 				m_rightButtonColor = colorDialog.Color;
 			}
+			m_customColors = colorDialog.CustomColors;
+			colorDialog.Dispose();
 		}
 		
 		/// <summary>
@@ -394,7 +401,8 @@ namespace LEAD.Samples.Windows.Forms.CS
 				// retrieve 'DrawRectangle' structure
 				DrawRectangle drawRect = (DrawRectangle)m_rectangleList[i];
 				// draw it!
-				e.Graphics.DrawRectangle(new System.Drawing.Pen(drawRect.Color),drawRect.Rectangle);
+				using (System.Drawing.Pen pen = new System.Drawing.Pen(drawRect.Color))
+					e.Graphics.DrawRectangle(pen,drawRect.Rectangle);
 			}
 		}
 
@@ -406,6 +414,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 			// show 'About' dialog
 			AboutDialog about = new AboutDialog();
 			about.ShowDialog(this);
+			about.Dispose();
 		}
 	}
 	
