@@ -132,6 +132,7 @@ Public Class MainForm
 				' The Bitmap constructor throws for files it cannot read as images. The
 				' handler below reports this, and the previous image stays displayed.
 				Dim bitmap As System.Drawing.Bitmap = New System.Drawing.Bitmap(dialog.FileName)
+				If Not PictureBox.Image Is Nothing Then PictureBox.Image.Dispose()
 				PictureBox.Image = bitmap
 
 				Me.Text = dialog.FileName + " - " + m_title
@@ -194,6 +195,7 @@ Public Class MainForm
 	'
 	Private Sub menuFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuFileClose.Click
 		' Clearing the image makes UpdateMyMenu hide Save and Close again.
+		PictureBox.Image.Dispose()
 		PictureBox.Image = Nothing
 		Me.Text = m_title
 		UpdateMyMenu
@@ -262,8 +264,8 @@ Public Class MainForm
 
 		dialog.AllowFullOpen = True
 		dialog.AnyColor = True
-		' The same array is handed to every colour dialog, so custom colours the user defines
-		' persist for the life of the form.
+		' The dialog works on a copy of the array, so it is read back afterwards; custom colours
+		' the user defines persist for the life of the form.
 		dialog.CustomColors = m_customColors
 		dialog.Color = PictureBox.BackColor
 		' On Cancel the back colour is left unchanged. No menu item depends on the colour, so
@@ -271,6 +273,7 @@ Public Class MainForm
 		If (dialog.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
 			PictureBox.BackColor = dialog.Color
 		End If
+		m_customColors = dialog.CustomColors
 	End Sub
 
 	Private Sub menuControlBorderStyleNone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuControlBorderStyleNone.Click
