@@ -51,7 +51,7 @@ Public Class AutoTrimDialog
             Label1.Text = "&Threshold"
             m_thresholdName = "Threshold"
             m_min = 0
-            m_max = 244
+            m_max = 255
 
          Case Mode.Posterize
             Me.Text = "Posterize"

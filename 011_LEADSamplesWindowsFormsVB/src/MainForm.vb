@@ -216,9 +216,10 @@ Partial Public Class MainForm
             Try
 
                 ' A Bitmap built from a path keeps that file open for as long as the Bitmap
-                ' lives.
+                ' lives, so the image it replaces is disposed.
                 Dim image As New Bitmap(openDialog.FileName)
 
+                If Not pictureBox.Image Is Nothing Then pictureBox.Image.Dispose()
                 pictureBox.Image = image
                 Me.Text = openDialog.FileName + " - " + m_title
                 UpdateMyMenu()
@@ -282,6 +283,7 @@ Partial Public Class MainForm
     ''' With the image gone, UpdateMyMenu hides Save, Close and the Image and Color menus.
     ''' </summary>
     Private Sub menuFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuFileClose.Click
+        pictureBox.Image.Dispose()
         pictureBox.Image = Nothing
         Me.Text = m_title
         UpdateMyMenu()
