@@ -93,7 +93,7 @@ namespace LEAD.Samples.Windows.Forms.CS
 		{
 			switch (m_mode)
 			{
-				case Mode.AutoTrim: Set("Auto Trim", "&Threshold", "Threshold", 0, 244); break;
+				case Mode.AutoTrim: Set("Auto Trim", "&Threshold", "Threshold", 0, 255); break;
 				case Mode.Posterize: Set("Posterize", "&Level per color plane", "Level", 2, 64); break;
 				case Mode.Mosaic: Set("Mosaic", "&Tile Size", "Tile size", 2, 64); break;
 				case Mode.Average: Set("Average", "&Sample Size", "Sample size", 3, 11); break;
