@@ -88,11 +88,11 @@ public class MainFormTests : IDisposable
         };
     }
 
-    static void AssertSamePixels(Image expected, Image actual)
+    void AssertBoxShows(Image expected)
     {
         for (int y = 0; y < expected.Height; y++)
             for (int x = 0; x < expected.Width; x++)
-                Assert.Equal(((Bitmap)expected).GetPixel(x, y), ((Bitmap)actual).GetPixel(x, y));
+                Assert.Equal(((Bitmap)expected).GetPixel(x, y), Pixel(x, y));
     }
 
     Color Pixel(int x, int y)
@@ -168,13 +168,13 @@ public class MainFormTests : IDisposable
         SpatialFilter sobel = new SpatialFilter();
         sobel.SetType(SpatialFilter.Type.SobelVertical);
         Answering("menuImageSpatialFiltersSobel_Click", Step("GradientDialog", Pick("Vertical")));
-        AssertSamePixels(new ImageProcessing().Spatial(before, sobel, null), box.Image);
+        AssertBoxShows(new ImageProcessing().Spatial(before, sobel, null));
 
         box.Image = before;
         BinaryFilter erosion = new BinaryFilter();
         erosion.SetType(BinaryFilter.Type.B5_5);
         Answering("menuImageBinaryFilterErosion_Click", Step("GradientDialog", Pick("5x5")));
-        AssertSamePixels(new ImageProcessing().Binary(before, erosion, null), box.Image);
+        AssertBoxShows(new ImageProcessing().Binary(before, erosion, null));
     }
 
     [Fact]
