@@ -1,9 +1,9 @@
-' Prints the event value 10 first, then Describe's returned message.
+' Prints the event value 10 first, then Method1's returned message.
 Module Module1
 	Sub Main()
 		Dim Result As String
 
-		Result = myObject.Describe(10)
+		Result = myObject.Method1(10)
 		Console.WriteLine(Result)
 
 		myObject.Property1 = "Value"

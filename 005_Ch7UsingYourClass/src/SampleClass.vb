@@ -2,7 +2,7 @@
 Class SampleClass
 	Event Event1(ByVal Value As Integer)
 
-	Function Describe(ByVal val As Integer) As String
+	Function Method1(ByVal val As Integer) As String
 		' Handlers run synchronously here, before the return.
 		RaiseEvent Event1(val)
 		Return "Sample return value from calling Method1"
