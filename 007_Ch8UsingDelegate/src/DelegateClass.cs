@@ -9,12 +9,11 @@ namespace Ch8_UsingDelegate
 
         public object Multiplier(int number, int multiply, Add myAddFunction)
         {
-            int sum = 1;
             int result = 0;
 
             // Runs multiply times, so 5 and 4 give 0, 5, 10, 15, then 20, and a multiply of zero
             // or less returns 0.
-            for (int i = sum; i <= multiply; i = checked(i + 1))
+            for (int i = 1; i <= multiply; i = checked(i + 1))
             {
                 result = myAddFunction(result, number);
             }

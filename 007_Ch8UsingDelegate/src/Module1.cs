@@ -19,9 +19,9 @@ namespace Ch8_UsingDelegate
         [STAThread]
         public static void Main()
         {
-            DelegateClass mydelegateheadscript = new DelegateClass();
+            DelegateClass myDelegateClass = new DelegateClass();
 
-            object multiplyres = mydelegateheadscript.Multiplier(5, 4, AddFunction);
+            object multiplyres = myDelegateClass.Multiplier(5, 4, AddFunction);
 
             Console.WriteLine(multiplyres);
             Console.ReadLine();
