@@ -43,10 +43,9 @@ namespace Ch12_UsingWebControlProjects
 		/// </summary>
 		protected override void Render(HtmlTextWriter output) 
 		{
-			WebCustomControl1 thisControl = this;
 			// A null header concatenates as empty, giving <H1></H1>.
 			output.Write("<H1>" + myHeader + "</H1>");
-			output.Write(thisControl.Text);
+			output.Write(Text);
 		}
 
 
