@@ -2,6 +2,6 @@
 ''' Pairs a rectangle with its colour; assigning it copies both fields.
 ''' </summary>
 Friend Structure DrawRectangle
-    Public c As Color
-    Public r As Rectangle
+    Public Color As Color
+    Public Rectangle As Rectangle
 End Structure

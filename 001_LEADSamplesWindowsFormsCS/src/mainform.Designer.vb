@@ -22,7 +22,7 @@ Partial Class MainForm
     Friend WithEvents menuFile As System.Windows.Forms.MenuItem
     Friend WithEvents menuFileExit As System.Windows.Forms.MenuItem
     Friend WithEvents menuOptions As System.Windows.Forms.MenuItem
-    Friend WithEvents menuOptionsLeftMouseButtons As System.Windows.Forms.MenuItem
+    Friend WithEvents menuOptionsLeftMouseButton As System.Windows.Forms.MenuItem
     Friend WithEvents menuOptionsLeftMouseButtonOptions As System.Windows.Forms.MenuItem
     Friend WithEvents menuOptionsLeftMouseButtonColor As System.Windows.Forms.MenuItem
     Friend WithEvents menuOptionsRightMouseButton As System.Windows.Forms.MenuItem
@@ -41,7 +41,7 @@ Partial Class MainForm
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(MainForm))
         Me.menuOptionsRightMouseButtonColor = New System.Windows.Forms.MenuItem()
-        Me.menuOptionsLeftMouseButtons = New System.Windows.Forms.MenuItem()
+        Me.menuOptionsLeftMouseButton = New System.Windows.Forms.MenuItem()
         Me.menuOptionsLeftMouseButtonOptions = New System.Windows.Forms.MenuItem()
         Me.menuOptionsLeftMouseButtonColor = New System.Windows.Forms.MenuItem()
         Me.menuOptionsSep1 = New System.Windows.Forms.MenuItem()
@@ -62,11 +62,11 @@ Partial Class MainForm
         Me.menuOptionsRightMouseButtonColor.Index = 1
         Me.menuOptionsRightMouseButtonColor.Text = "&Color..."
         '
-        'menuOptionsLeftMouseButtons
+        'menuOptionsLeftMouseButton
         '
-        Me.menuOptionsLeftMouseButtons.Index = 0
-        Me.menuOptionsLeftMouseButtons.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuOptionsLeftMouseButtonOptions, Me.menuOptionsLeftMouseButtonColor})
-        Me.menuOptionsLeftMouseButtons.Text = "&Left Mouse Button"
+        Me.menuOptionsLeftMouseButton.Index = 0
+        Me.menuOptionsLeftMouseButton.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuOptionsLeftMouseButtonOptions, Me.menuOptionsLeftMouseButtonColor})
+        Me.menuOptionsLeftMouseButton.Text = "&Left Mouse Button"
         '
         'menuOptionsLeftMouseButtonOptions
         '
@@ -108,7 +108,7 @@ Partial Class MainForm
         'menuOptions
         '
         Me.menuOptions.Index = 1
-        Me.menuOptions.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuOptionsLeftMouseButtons, Me.menuOptionsRightMouseButton, Me.menuOptionsSep1, Me.menuOptionsClear})
+        Me.menuOptions.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuOptionsLeftMouseButton, Me.menuOptionsRightMouseButton, Me.menuOptionsSep1, Me.menuOptionsClear})
         Me.menuOptions.Text = "&Options"
         '
         'menuOptionsRightMouseButton

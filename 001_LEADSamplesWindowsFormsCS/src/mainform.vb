@@ -143,12 +143,12 @@ Public Class MainForm
                     Dim oDrawRectangle As New DrawRectangle
                     ' Any button other than Left gets the right button colour.
                     If e.Button = MouseButtons.Left Then
-                        oDrawRectangle.c = m_leftButtonColor
+                        oDrawRectangle.Color = m_leftButtonColor
                     Else
-                        oDrawRectangle.c = m_rightButtonColor
+                        oDrawRectangle.Color = m_rightButtonColor
                     End If
                     ' The stored rectangle is what OnPaint draws on every repaint until Clear.
-                    oDrawRectangle.r = RubberBand.UnmangleRectangle(e.Rectangle)
+                    oDrawRectangle.Rectangle = RubberBand.UnmangleRectangle(e.Rectangle)
                     m_rectangleList.Add(oDrawRectangle)
                     Refresh()
                 End If
@@ -174,8 +174,8 @@ Public Class MainForm
         For i = 0 To m_rectangleList.Count - 1
             Dim drawRect As DrawRectangle = CType(m_rectangleList(i), DrawRectangle)
 
-            Using pen As New Pen(drawRect.c)
-                e.Graphics.DrawRectangle(pen, drawRect.r)
+            Using pen As New Pen(drawRect.Color)
+                e.Graphics.DrawRectangle(pen, drawRect.Rectangle)
             End Using
         Next i
     End Sub
