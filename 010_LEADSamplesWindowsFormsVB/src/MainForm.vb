@@ -43,11 +43,11 @@ Public Class MainForm
 	Private Sub UpdateMyMenu()
 		' True only while an image is loaded. Save, Close and their separator are hidden
 		' otherwise, so the menu never offers to save an empty picture box.
-		Dim flag As Boolean = (PictureBox.Image Is Nothing) = false
+		Dim imageExists As Boolean = Not (PictureBox.Image Is Nothing)
 
-		menuFileSave.Visible = flag
-		menuFileClose.Visible = flag
-		menuFileSep2.Visible = flag
+		menuFileSave.Visible = imageExists
+		menuFileClose.Visible = imageExists
+		menuFileSep2.Visible = imageExists
 
 		menuControlBackErase.Checked = PictureBox.BackErase
 		menuControlAutoRepaint.Checked = PictureBox.AutoRepaint
