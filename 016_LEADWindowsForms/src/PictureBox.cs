@@ -536,8 +536,7 @@ namespace LEAD.Windows.Forms
 			// The scroll range must be updated before the position is set. The position is negated
 			// because AutoScrollPosition reads negative but is set with positive values.
 			ResetScrollbars();
-			Point scrollPoint = new Point(-destRect.Left, -destRect.Top);
-			AutoScrollPosition = scrollPoint;
+			AutoScrollPosition = new Point(-destRect.Left, -destRect.Top);
 			TryRepaint();
 		}
 
@@ -624,11 +623,11 @@ namespace LEAD.Windows.Forms
 				m_oldSize = Size;
 				// The old flag is restored rather than cleared, so a call made inside the SizeMode
 				// setter leaves that setter's flag raised.
-				bool b = m_ignoreSizeChanged;
+				bool oldIgnoreSizeChanged = m_ignoreSizeChanged;
 				m_ignoreSizeChanged = true;
 				Size = GetZoomedSrcSize(GetSrcRectangle());
 				// Prevents the size change made here from being handled again
-				m_ignoreSizeChanged = b;
+				m_ignoreSizeChanged = oldIgnoreSizeChanged;
 			}
 			else
 			{
@@ -738,9 +737,8 @@ namespace LEAD.Windows.Forms
 					case PictureBoxSizeMode.Normal:
 						if(AutoScroll)
 						{
-							Size szZoomedSrcSize = GetZoomedSrcSize(GetSrcRectangle());
 							// Scrollbars appear once the zoomed source exceeds the client area.
-							AutoScrollMinSize = szZoomedSrcSize;
+							AutoScrollMinSize = GetZoomedSrcSize(GetSrcRectangle());
 						}
 						break;
 						// AutoScroll only exists in Normal mode
@@ -828,12 +826,11 @@ namespace LEAD.Windows.Forms
 			return new Rectangle(ptUL, new Size(ptBR.X - ptUL.X, ptBR.Y - ptUL.Y));
 		}
 
-		private int MulDiv(int x1, int x2, int x3)
+		private int MulDiv(int number, int numerator, int denominator)
 		{
 			// Uses 64-bit math so the product cannot overflow. Example: 50000*50000 exceeds int.
-			// Truncates toward zero, and x3 = 0 throws DivideByZeroException.
-			int iRet = (int)((long)x1 * (long)x2 / (long)x3);
-			return iRet;        
+			// Truncates toward zero, and denominator = 0 throws DivideByZeroException.
+			return (int)((long)number * numerator / denominator);
 		}
 
 		/// <summary>

@@ -75,7 +75,7 @@ namespace LEAD.Windows.Forms
 	/// <summary>
 	/// RubberBand class for the PictureBox control
 	/// </summary>
-	public partial class RubberBand
+	public class RubberBand
 	{
 		#region Private Members
 		private bool m_enabled = true;
@@ -263,8 +263,7 @@ namespace LEAD.Windows.Forms
 		private Point FitPointIntoClipRectangle(Point point)
 		{
 			Point ptRet = point;
-			Rectangle rectClipScreen = m_clipRectangle;
-			rectClipScreen = m_owner.RectangleToScreen(rectClipScreen);
+			Rectangle rectClipScreen = m_owner.RectangleToScreen(m_clipRectangle);
 			// Clamps into the clip rectangle in screen space. Example: clip x range 10..410 and x
 			// 500 gives 410.
 			ptRet.X = Math.Max(rectClipScreen.Left, Math.Min(rectClipScreen.Right, ptRet.X));
