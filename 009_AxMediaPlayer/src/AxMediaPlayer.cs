@@ -1421,12 +1421,12 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual void ShowDialog(MediaPlayer.MPShowDialogConstants mpDialogIndex)
         {
-            ocx.ShowDialog((MediaPlayer.MPShowDialogConstants)mpDialogIndex);
+            ocx.ShowDialog(mpDialogIndex);
         }
 
         public virtual void SetCurrentEntry(int entryNumber)
         {
-            ocx.SetCurrentEntry((int)entryNumber);
+            ocx.SetCurrentEntry(entryNumber);
         }
 
         /// <summary>
@@ -1435,7 +1435,7 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual int GetCurrentEntry()
         {
-            return (int)ocx.GetCurrentEntry();
+            return ocx.GetCurrentEntry();
         }
 
         /// <summary>
@@ -1444,12 +1444,12 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual string GetMediaParameterName(int entryNum, int index)
         {
-            return (string)ocx.GetMediaParameterName((int)entryNum, (int)index);
+            return ocx.GetMediaParameterName(entryNum, index);
         }
 
         public virtual string GetMediaParameter(int entryNum, string bstrParameterName)
         {
-            return (string)ocx.GetMediaParameter((int)entryNum, (string)bstrParameterName);
+            return ocx.GetMediaParameter(entryNum, bstrParameterName);
         }
 
         /// <summary>
@@ -1458,17 +1458,17 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual bool GetStreamSelected(int streamNum)
         {
-            return (bool)ocx.GetStreamSelected((int)streamNum);
+            return ocx.GetStreamSelected(streamNum);
         }
 
         public virtual int GetStreamGroup(int streamNum)
         {
-            return (int)ocx.GetStreamGroup((int)streamNum);
+            return ocx.GetStreamGroup(streamNum);
         }
 
         public virtual string GetStreamName(int streamNum)
         {
-            return (string)ocx.GetStreamName((int)streamNum);
+            return ocx.GetStreamName(streamNum);
         }
 
         /// <summary>
@@ -1487,7 +1487,7 @@ namespace AxMediaPlayer
 
         public virtual void StreamSelect(int streamNum)
         {
-            ocx.StreamSelect((int)streamNum);
+            ocx.StreamSelect(streamNum);
         }
 
         /// <summary>
@@ -1506,7 +1506,7 @@ namespace AxMediaPlayer
 
         public virtual bool IsSoundCardEnabled()
         {
-            return (bool)ocx.IsSoundCardEnabled();
+            return ocx.IsSoundCardEnabled();
         }
 
         /// <summary>
@@ -1530,27 +1530,27 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual string GetMediaInfoString(MediaPlayer.MPMediaInfoType mediaInfoType)
         {
-            return (string)ocx.GetMediaInfoString((MediaPlayer.MPMediaInfoType)mediaInfoType);
+            return ocx.GetMediaInfoString(mediaInfoType);
         }
 
         public virtual string GetMoreInfoURL(MediaPlayer.MPMoreInfoType moreInfoType)
         {
-            return (string)ocx.GetMoreInfoURL((MediaPlayer.MPMoreInfoType)moreInfoType);
+            return ocx.GetMoreInfoURL(moreInfoType);
         }
 
         public virtual string GetCodecURL(int codecNum)
         {
-            return (string)ocx.GetCodecURL((int)codecNum);
+            return ocx.GetCodecURL(codecNum);
         }
 
         public virtual string GetCodecDescription(int codecNum)
         {
-            return (string)ocx.GetCodecDescription((int)codecNum);
+            return ocx.GetCodecDescription(codecNum);
         }
 
         public virtual bool GetCodecInstalled(int codecNum)
         {
-            return (bool)ocx.GetCodecInstalled((int)codecNum);
+            return ocx.GetCodecInstalled(codecNum);
         }
 
         /// <summary>
@@ -1564,7 +1564,7 @@ namespace AxMediaPlayer
 
         public virtual string GetMarkerName(int markerNum)
         {
-            return (string)ocx.GetMarkerName((int)markerNum);
+            return ocx.GetMarkerName(markerNum);
         }
 
         /// <summary>
@@ -1573,7 +1573,7 @@ namespace AxMediaPlayer
         /// </summary>
         public virtual double GetMarkerTime(int markerNum)
         {
-            return (double)ocx.GetMarkerTime((int)markerNum);
+            return ocx.GetMarkerTime(markerNum);
         }
 
         /// <summary>

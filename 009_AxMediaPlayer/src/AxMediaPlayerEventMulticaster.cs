@@ -1,5 +1,5 @@
 //
-// MediaPlayerEventMulticaster.cs
+// AxMediaPlayerEventMulticaster.cs
 //
 
 using System;
