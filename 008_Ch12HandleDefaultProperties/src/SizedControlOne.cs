@@ -13,7 +13,7 @@ namespace Ch12_HandleDefaultProperties
             InitializeComponent();
         }
 
-        private void UserControl1_Load(object sender, EventArgs e)
+        private void SizedControlOne_Load(object sender, EventArgs e)
         {
         }
     }

@@ -14,7 +14,7 @@ namespace Ch12_HandleDefaultProperties
             InitializeComponent();
         }
 
-        private void UserControl1_Load(object sender, EventArgs e)
+        private void SizedControlThree_Load(object sender, EventArgs e)
         {
         }
 
